@@ -12,7 +12,7 @@ Module p
     ''' names the files shipped beside the exe.
     ''' </summary>
     Sub AflaFis()
-        str = AppDomain.CurrentDomain.BaseDirectory
+        str = AppDomain.CurrentDomain.BaseDirectory.TrimEnd(IO.Path.DirectorySeparatorChar) & IO.Path.DirectorySeparatorChar
     End Sub
 
     Sub oc()
