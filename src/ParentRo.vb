@@ -817,6 +817,8 @@ Public Class ParentRo
                 vStr = drc(19).ToString.Trim + " "
                 If (Not String.IsNullOrEmpty(Convert.ToString(drc(20)))) Then
                     vNr = "Nr: " & drc(20) & " "
+                Else
+                    vNr = String.Empty
                 End If
                 vBl = drc(21).ToString.Trim
                 If (vBl <> String.Empty) Then
@@ -1442,7 +1444,7 @@ Public Class ParentRo
         End If
     End Sub
     ''' <summary>
-    ''' Jumps to the first row in dv order whose column 3, trimmed and lowercased, starts with the
+    ''' Jumps to the first row in dv order whose column 2, trimmed and lowercased, starts with the
     ''' typed character. nrcar is always 1.
     ''' </summary>
     Private Sub dg_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles dg.KeyPress
@@ -1451,8 +1453,8 @@ Public Class ParentRo
         nume = e.KeyChar
         nrcar = nume.Length
         For i = 0 To dv.Count - 1
-            If dv(i)(3).ToString.Trim.ToLower.Length >= nrcar Then
-                If (dv(i)(3).ToString.Trim.ToLower.Substring(0, nrcar) = nume) Then
+            If dv(i)(2).ToString.Trim.ToLower.Length >= nrcar Then
+                If (dv(i)(2).ToString.Trim.ToLower.Substring(0, nrcar) = nume) Then
                     ' BindingSource1 wraps dv, so index i in dv is also the binding position.
                     BindingSource1.Position = i
                     Exit For

@@ -101,6 +101,29 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Sub TypedLetter_MovesToTheFirstCompanyWhoseNameStartsWithIt()
+        Sample()
+        Using f = Open()
+            GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.dg, {New KeyPressEventArgs("f"c)})
+            Assert.Equal(2, f.BindingSource1.Position)
+            Assert.Equal("Fructa Vest SRL", f.dg.CurrentRow.Cells(2).Value)
+        End Using
+    End Sub
+
+    <Fact>
+    Sub Top10_TabIsThereAndSelectingItReachesTheHandlerWithThePdf()
+        Sample()
+        Using f = Open()
+            Assert.Contains(f.TabPage2, f.TabControl1.TabPages.Cast(Of TabPage))
+            Dim selected = -1
+            AddHandler f.TabControl1.SelectedIndexChanged, Sub() selected = f.TabControl1.SelectedIndex
+            f.TabControl1.SelectedTab = f.TabPage2
+            Assert.Equal(1, selected)
+            Assert.True(IO.File.Exists(p.str & "Files\top_10_exp.pdf"))
+        End Using
+    End Sub
+
+    <Fact>
     Sub SelectAll_ChecksEveryCompanyAndDeselectAllClearsThem()
         Sample()
         Using f = Open()

@@ -17,7 +17,7 @@ Public Class RuleTests
     End Function
 
     <Fact>
-    Sub DetailPage_LabelsAddressPartsAndBlanksZeroSectorAndRegistration()
+    Sub DetailPage_LabelsAddressPartsAndLeavesOutWhatTheNextCompanyLacks()
         Reset()
         AddCompany(1, "Plina", 2, ", JUDE, localitate, sector, strada, nr, bloc, scara, etaj, ap, cod_postal, nr_reg, cod_fiscal",
                    {40, "Bucuresti", "3", "Bd. Unirii", "7", "A1", "2", "4", "15", "030001", "J40/1/2001", "123"})
@@ -28,6 +28,7 @@ Public Class RuleTests
         Assert.Contains("<td>123</td>", p(0))
         Assert.Contains("<td>   Str. Mica ", p(1))
         Assert.DoesNotContain("Sector", p(1))
+        Assert.DoesNotContain("Nr:", p(1))
         Assert.Contains("<td class='left'>Nr. inregistrare</td>          <td></td>", p(1))
         Assert.Contains("<td class='left'>Cod fiscal</td>          <td></td>", p(1))
     End Sub
