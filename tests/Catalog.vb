@@ -22,6 +22,16 @@ Module Catalog
         End Using
     End Sub
 
+    ''' <summary>Holds the whole database until disposed, so that the program's queries wait.</summary>
+    Function Hold() As IDisposable
+        Dim con As New SqliteConnection("Data Source=" & Db)
+        con.Open()
+        Using cmd As New SqliteCommand("BEGIN EXCLUSIVE", con)
+            cmd.ExecuteNonQuery()
+        End Using
+        Return con
+    End Function
+
     ''' <summary>Empties the catalog, then writes the counties, countries and sections the tests use.</summary>
     Sub Reset()
         ' The last window's connection may hold a reader that a stopped export left open.
@@ -35,13 +45,12 @@ Module Catalog
         Exec("INSERT INTO subsect VALUES (1, 1, 'Cereale'), (2, 1, 'Fructe'), (3, 2, 'Motoare')")
     End Sub
 
-    ''' <summary>Writes one company with the given columns, and returns its codi.</summary>
-    Function AddCompany(codi As Integer, firma As String, ca As Double, Optional columns As String = "", Optional values() As Object = Nothing) As Integer
+    ''' <summary>Writes one company, with id and codi both codi, and the given further columns.</summary>
+    Sub AddCompany(codi As Integer, firma As String, ca As Double, Optional columns As String = "", Optional values() As Object = Nothing)
         Dim all As New List(Of Object) From {codi, codi, firma, ca}
         If values IsNot Nothing Then all.AddRange(values)
         Exec("INSERT INTO company (id, codi, firma, ca" & columns & ") VALUES (?, ?, ?, ?" & String.Concat(Enumerable.Repeat(", ?", all.Count - 4)) & ")", all.ToArray())
-        Return codi
-    End Function
+    End Sub
 
     ''' <summary>Links a company to a subsection and to a country in one category (1 Import, 2 Export).</summary>
     Sub Link(codi As Integer, subsect As Integer, country As Integer, cat As Integer)
@@ -91,8 +100,8 @@ Module Catalog
     ''' Waits for a box other than the main window, answers it and returns its message. A file box
     ''' gets answer as its file name; a message box has the button that reads answer clicked.
     ''' </summary>
-    Function Reply(answer As String, Optional seconds As Integer = 20) As String
-        Dim until = DateTime.Now.AddSeconds(seconds)
+    Function Reply(answer As String) As String
+        Dim until = DateTime.Now.AddSeconds(20)
         While DateTime.Now < until
             Application.DoEvents()
             For Each box As Form In Application.OpenForms.Cast(Of Form).ToArray()
@@ -134,21 +143,19 @@ Module Catalog
         Return all
     End Function
 
-    ''' <summary>Runs act, answers the box that it opens, and returns that box's message.</summary>
+    ''' <summary>
+    ''' Runs act, answers the box that it opens, and returns that box's message. The answer comes
+    ''' from a timer of this thread, which ticks inside the box's modal loop.
+    ''' </summary>
     Function Answer(reply As String, act As Action) As String
         Dim said As String = Nothing
-        Later(Sub() said = Catalog.Reply(reply))
-        act()
-        Return said
-    End Function
-
-    ''' <summary>Starts act on a timer of this thread, so that it runs inside the modal loop it opens.</summary>
-    Sub Later(act As Action)
         Dim t As New Timer With {.Interval = 50}
         AddHandler t.Tick, Sub()
                                t.Stop()
-                               act()
+                               said = Catalog.Reply(reply)
                            End Sub
         t.Start()
-    End Sub
+        act()
+        Return said
+    End Function
 End Module

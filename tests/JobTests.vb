@@ -168,22 +168,24 @@ Public Class JobTests
 
     <Fact>
     Sub StopExport_EndsTheExportBeforeAllRowsAreWritten()
-        Reset()
-        For i = 1 To 3000
-            AddCompany(i, "Firma " & i, i)
-        Next
+        Sample()
         Dim file = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".xlsx")
         Using f = Open()
             f.ToolStripComboBox1.SelectedIndex = 0
-            Answer(file, Sub() f.ToolStripButton17.PerformClick())
-            While Val(f.ii.Text) < 1
-                Application.DoEvents()
-            End While
-            f.stope.PerformButtonClick()
-            ' The export's Catch shows the abort itself before its Finally reports the stop.
-            Assert.StartsWith("System.Threading.ThreadAbortException", Reply("OK"))
-            Assert.Equal("Export oprit", Reply("OK"))
-            Assert.InRange(CInt(f.ii.Text), 1, 2999)
+            ' While another connection holds the database, the export waits at its first company,
+            ' so that the stop always comes in the middle of it.
+            Using Hold()
+                Answer(file, Sub() f.ToolStripButton17.PerformClick())
+                While f.ToolStripProgressBar1.Value < 1
+                    Application.DoEvents()
+                End While
+                f.stope.PerformButtonClick()
+                ' The export's Catch first shows the abort, then its Finally reports the stop.
+                Assert.StartsWith("System.Threading.ThreadAbortException", Reply("OK"))
+                Assert.Equal("Export oprit", Reply("OK"))
+            End Using
+            Assert.Equal("1", f.ii.Text)
+            Assert.Equal("3", f.it.Text)
             Assert.True(f.dg.Enabled)
             Assert.False(IO.File.Exists(file))
         End Using
