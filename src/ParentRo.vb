@@ -276,10 +276,6 @@ Public Class ParentRo
         End If
     End Function
     Private Sub ParentRo_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' The export runs on MyThreadExport and sets the grid, the status labels and the progress
-        ' bar directly from that thread. With this check off, those calls do not throw
-        ' InvalidOperationException.
-        System.Windows.Forms.Control.CheckForIllegalCrossThreadCalls = False
         ' The panel stays hidden while the lists and the grid are filled, and is shown again at
         ' the end of Load.
         Panel1.Visible = False
@@ -375,6 +371,7 @@ Public Class ParentRo
             BindingNavigator2.BindingSource = BindingSource1
             dg.DataSource = BindingSource1
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         Finally
             da.Dispose()
             da = Nothing
@@ -515,8 +512,10 @@ Public Class ParentRo
     Function GetSectiuni(ByVal cui As Integer, ByVal cat As Integer)
         Dim values As New List(Of String)()
 
+        Dim cmd As OleDb.OleDbCommand = Nothing
+        Dim myReader As OleDb.OleDbDataReader = Nothing
         Try
-            Dim cmd As OleDb.OleDbCommand = New OleDb.OleDbCommand("SectiuniSp", p.con)
+            cmd = New OleDb.OleDbCommand("SectiuniSp", p.con)
 
             cmd.CommandType = CommandType.StoredProcedure
             cmd.Parameters.Add(New OleDbParameter("@cui", OleDbType.Integer, 4, "cui"))
@@ -525,7 +524,7 @@ Public Class ParentRo
             cmd.Parameters("@cat").Value = cat
             ' Each list is read and its reader closed before the caller opens drc on the same
             ' connection. That way only one reader is open at a time on that connection.
-            Dim myReader As OleDb.OleDbDataReader = cmd.ExecuteReader()
+            myReader = cmd.ExecuteReader()
 
             While myReader.Read()
                 values.Add(myReader.Item(0).ToString())
@@ -535,7 +534,8 @@ Public Class ParentRo
             myReader.Close()
         Catch ex As Exception
         Finally
-            DomCmd.Dispose()
+            If myReader IsNot Nothing Then myReader.Close()
+            cmd.Dispose()
         End Try
 
         Return values
@@ -543,14 +543,16 @@ Public Class ParentRo
     Function GetSubsectiuni(ByVal cui As Integer, ByVal cat As Integer)
         Dim values As New List(Of String)()
 
+        Dim cmd As OleDb.OleDbCommand = Nothing
+        Dim myReader As OleDb.OleDbDataReader = Nothing
         Try
-            Dim cmd As OleDb.OleDbCommand = New OleDb.OleDbCommand("SubsectiuniSp", p.con)
+            cmd = New OleDb.OleDbCommand("SubsectiuniSp", p.con)
             cmd.CommandType = CommandType.StoredProcedure
             cmd.Parameters.Add(New OleDbParameter("@cui", OleDbType.Integer, 4, "cui"))
             cmd.Parameters("@cui").Value = cui
             cmd.Parameters.Add(New OleDbParameter("@cat", OleDbType.Integer, 4, "cat"))
             cmd.Parameters("@cat").Value = cat
-            Dim myReader As OleDb.OleDbDataReader = cmd.ExecuteReader()
+            myReader = cmd.ExecuteReader()
 
             While myReader.Read()
                 values.Add(myReader.Item(0).ToString())
@@ -560,7 +562,8 @@ Public Class ParentRo
             myReader.Close()
         Catch ex As Exception
         Finally
-            DomCmd.Dispose()
+            If myReader IsNot Nothing Then myReader.Close()
+            cmd.Dispose()
         End Try
 
         Return values
@@ -568,15 +571,17 @@ Public Class ParentRo
     Function GetCountries(ByVal cui As Integer, ByVal cat As Integer)
         Dim values As New List(Of String)()
 
+        Dim cmd As OleDb.OleDbCommand = Nothing
+        Dim myReader As OleDb.OleDbDataReader = Nothing
         Try
-            Dim cmd As OleDb.OleDbCommand = New OleDb.OleDbCommand("CountriesSp", p.con)
+            cmd = New OleDb.OleDbCommand("CountriesSp", p.con)
 
             cmd.CommandType = CommandType.StoredProcedure
             cmd.Parameters.Add(New OleDbParameter("@cui", OleDbType.Integer, 4, "cui"))
             cmd.Parameters("@cui").Value = cui
             cmd.Parameters.Add(New OleDbParameter("@cat", OleDbType.Integer, 4, "cat"))
             cmd.Parameters("@cat").Value = cat
-            Dim myReader As OleDb.OleDbDataReader = cmd.ExecuteReader()
+            myReader = cmd.ExecuteReader()
 
             While myReader.Read()
                 values.Add(myReader.Item(0).ToString())
@@ -586,7 +591,8 @@ Public Class ParentRo
             myReader.Close()
         Catch ex As Exception
         Finally
-            DomCmd.Dispose()
+            If myReader IsNot Nothing Then myReader.Close()
+            cmd.Dispose()
         End Try
 
         Return values
@@ -631,11 +637,12 @@ Public Class ParentRo
     End Function
     Sub UmpleLista()
 
+        Dim inits As System.IO.FileStream = Nothing
         Try
             ' The same file is deleted in ParentRo_FormClosed. The page is rewritten on every row
             ' change, and ToolStripButton14_Click prints it from wb2.
             sFile = System.IO.Path.GetTempPath + "\cifile.htm"
-            Dim inits As System.IO.FileStream = New System.IO.FileStream(sFile, System.IO.FileMode.Create, System.IO.FileAccess.Write)
+            inits = New System.IO.FileStream(sFile, System.IO.FileMode.Create, System.IO.FileAccess.Write)
             Dim sw As System.IO.BufferedStream = New System.IO.BufferedStream(inits)
             ' Encoding.Unicode writes a UTF-16 byte order mark, which lets the browser detect the
             ' encoding of the Romanian text.
@@ -951,8 +958,11 @@ Public Class ParentRo
             FisierDate = System.IO.Path.GetTempPath + "cifile.htm"
             'deschid fisierul creat cu componenta web browser
             wb2.Navigate(FisierDate)
-        Catch
-            Dim f As Integer = 1
+        Catch ex As Exception
+            If drc IsNot Nothing Then drc.Close()
+            MessageBox.Show(ex.Message)
+        Finally
+            If inits IsNot Nothing Then inits.Close()
         End Try
 
     End Sub
@@ -965,31 +975,43 @@ Public Class ParentRo
 
         Dim nrTotal As Integer = 0
         Dim nrExportate As Integer = 0
-        ToolStripProgressBar1.Value = 0
-        exp.Text = "Exportate"
-        din.Text = "din"
-        ' ii and it hold the exported count and the total as text. The Finally block compares them
-        ' as integers to decide whether the export completed.
-        ii.Text = 0
-        it.Text = 0
+        ' The codes of the checked rows, read once, so that a search or a row change during the
+        ' export does not change what is exported.
+        Dim coduri As New List(Of Object)
+        ' The controls, the connection and the fields that UmpleLista also fills are used only on
+        ' the form's thread: each step that touches them runs there through Invoke.
+        Me.Invoke(New MethodInvoker(
+            Sub()
+                ToolStripProgressBar1.Value = 0
+                exp.Text = "Exportate"
+                din.Text = "din"
+                ' ii and it hold the exported count and the total as text. The Finally block compares them
+                ' as integers to decide whether the export completed.
+                ii.Text = 0
+                it.Text = 0
+            End Sub))
         Try
-            dg.EndEdit()
-            dg.Enabled = False
-            arata()
-            Dim l As Integer
-            For l = 0 To dg.Rows.Count - 1
-                If (dg(1, l).Value = True) Then
-                    nrTotal = nrTotal + 1
-                End If
+            Me.Invoke(New MethodInvoker(
+                Sub()
+                    dg.EndEdit()
+                    dg.Enabled = False
+                    arata()
+                    Dim l As Integer
+                    For l = 0 To dg.Rows.Count - 1
+                        If (dg(1, l).Value = True) Then
+                            nrTotal = nrTotal + 1
+                            coduri.Add(dg(0, l).Value)
+                        End If
 
-            Next
+                    Next
 
-            ToolStripProgressBar1.Minimum = 0
-            ' Maximum equals the number of checked rows, so the bar value is simply the count
-            ' exported so far.
-            ToolStripProgressBar1.Maximum = nrTotal
-            it.Text = nrTotal
-            sFile = vexp
+                    ToolStripProgressBar1.Minimum = 0
+                    ' Maximum equals the number of checked rows, so the bar value is simply the count
+                    ' exported so far.
+                    ToolStripProgressBar1.Maximum = nrTotal
+                    it.Text = nrTotal
+                End Sub))
+            Dim sFile As String = vexp
             Dim newtable As New DataTable
             ' ClosedXML uses the table name as the worksheet name, so the sheet is named "1".
             newtable.TableName = "1"
@@ -1007,172 +1029,179 @@ Public Class ParentRo
             newtable.Columns.Add("Web")
             newtable.Columns.Add("Administratori")
             Dim j As Integer
-            For j = 0 To dg.Rows.Count - 1
-                If (dg(1, j).Value = True) Then
+            For j = 0 To coduri.Count - 1
 
-                    nrExportate = nrExportate + 1
-                    ToolStripProgressBar1.Value = nrExportate
-                    Using com As OleDbCommand = New OleDbCommand("DetaliiSp", p.con)
-                        com.CommandType = CommandType.StoredProcedure
-                        com.Parameters.Add(New OleDb.OleDbParameter("@id", OleDb.OleDbType.Integer, 4, "codi"))
-                        com.Parameters("@id").Value = dg(0, j).Value
-                        ' The export lists sections (GetSectiuni), while the detail page lists
-                        ' subsections (GetSubsectiuni).
-                        Dim sel_is As List(Of String) = GetSectiuni(dg(0, j).Value, 1)
-                        Dim sel_es As List(Of String) = GetSectiuni(dg(0, j).Value, 2)
-                        Dim it_ As List(Of String) = GetCountries(dg(0, j).Value, 1)
-                        Dim et_ As List(Of String) = GetCountries(dg(0, j).Value, 2)
-                        drc = com.ExecuteReader()
-                        While drc.Read
-                            vNumeFirma = drc(0).ToString.Trim
+                nrExportate = nrExportate + 1
+                Me.Invoke(New MethodInvoker(
+                    Sub()
+                        ToolStripProgressBar1.Value = nrExportate
+                        Using com As OleDbCommand = New OleDbCommand("DetaliiSp", p.con)
+                            com.CommandType = CommandType.StoredProcedure
+                            com.Parameters.Add(New OleDb.OleDbParameter("@id", OleDb.OleDbType.Integer, 4, "codi"))
+                            com.Parameters("@id").Value = coduri(j)
+                            ' The export lists sections (GetSectiuni), while the detail page lists
+                            ' subsections (GetSubsectiuni).
+                            Dim sel_is As List(Of String) = GetSectiuni(coduri(j), 1)
+                            Dim sel_es As List(Of String) = GetSectiuni(coduri(j), 2)
+                            Dim it_ As List(Of String) = GetCountries(coduri(j), 1)
+                            Dim et_ As List(Of String) = GetCountries(coduri(j), 2)
+                            Using drc As OleDbDataReader = com.ExecuteReader()
+                                While drc.Read
+                                    vNumeFirma = drc(0).ToString.Trim
 
-                            vNrReg = drc(14).ToString
-                            vCodFiscal = drc(15).ToString
-                            vSectImport = String.Empty
-                            For Each s_is As String In sel_is
-                                vSectImport += s_is + Chr(13) + Chr(10)
-                            Next
-                            vTariImport = String.Empty
-                            For Each t_is As String In it_
-                                vTariImport += t_is + Chr(13) + Chr(10)
-                            Next
-                            vSectExport = String.Empty
-                            For Each s_es As String In sel_es
-                                vSectExport += s_es + Chr(13) + Chr(10)
-                            Next
-                            vTariExport = String.Empty
-                            For Each t_es As String In et_
-                                vTariExport += t_es + Chr(13) + Chr(10)
-                            Next
-                            vJudet = drc(16).ToString ' judet
-                            vLocal = drc(17).ToString 'oras
-                            vsector = drc(18).ToString 'sector
-                            If (vsector.Trim() = "0") Then vsector = String.Empty
-                            vStr = drc(19).ToString
-                            vNr = drc(20).ToString
-                            vBl = drc(21).ToString
-                            vSc = drc(22).ToString
-                            vEt = drc(23).ToString
-                            vAp = drc(24).ToString
-                            vCodp = NullHelper(drc(25))
-                            ' The postal code is kept only when it has exactly 6 characters and is
-                            ' not "0". For example, a 5-character value is dropped.
-                            If (vCodp.Trim() = "0") Or (vCodp.Length <> 6) Then vCodp = String.Empty
-                            ' The order is street, number, block, staircase, floor, apartment,
-                            ' locality, county and postal code. The county separator is always
-                            ' added. Example: street "S", number "3", locality "L", county "J" and
-                            ' no postal code give "S  Nr. 3, L, J".
-                            vAdresa = (If(String.IsNullOrEmpty(vStr) = False, vStr + " ", "")) + (If(String.IsNullOrEmpty(vNr) = False, " Nr. " + vNr, "")) +
-                                (If(String.IsNullOrEmpty(vBl) = False, " Bl. " + vBl, "")) + (If(String.IsNullOrEmpty(vSc) = False, " Sc. " + vSc, "")) +
-                                (If(String.IsNullOrEmpty(vEt) = False, " Et. " + vEt, "")) + (If(String.IsNullOrEmpty(vAp) = False, " Ap. " + vAp, "")) +
-                                (If(String.IsNullOrEmpty(vLocal) = False, ", " + vLocal, "")) +
-                                ", " + vJudet + (If(String.IsNullOrEmpty(vCodp) = False, ", " + vCodp, ""))
-                            vtel1 = drc(26).ToString
-                            vtel2 = drc(27).ToString
+                                    vNrReg = drc(14).ToString
+                                    vCodFiscal = drc(15).ToString
+                                    vSectImport = String.Empty
+                                    For Each s_is As String In sel_is
+                                        vSectImport += s_is + Chr(13) + Chr(10)
+                                    Next
+                                    vTariImport = String.Empty
+                                    For Each t_is As String In it_
+                                        vTariImport += t_is + Chr(13) + Chr(10)
+                                    Next
+                                    vSectExport = String.Empty
+                                    For Each s_es As String In sel_es
+                                        vSectExport += s_es + Chr(13) + Chr(10)
+                                    Next
+                                    vTariExport = String.Empty
+                                    For Each t_es As String In et_
+                                        vTariExport += t_es + Chr(13) + Chr(10)
+                                    Next
+                                    vJudet = drc(16).ToString ' judet
+                                    vLocal = drc(17).ToString 'oras
+                                    vsector = drc(18).ToString 'sector
+                                    If (vsector.Trim() = "0") Then vsector = String.Empty
+                                    vStr = drc(19).ToString
+                                    vNr = drc(20).ToString
+                                    vBl = drc(21).ToString
+                                    vSc = drc(22).ToString
+                                    vEt = drc(23).ToString
+                                    vAp = drc(24).ToString
+                                    vCodp = NullHelper(drc(25))
+                                    ' The postal code is kept only when it has exactly 6 characters and is
+                                    ' not "0". For example, a 5-character value is dropped.
+                                    If (vCodp.Trim() = "0") Or (vCodp.Length <> 6) Then vCodp = String.Empty
+                                    ' The order is street, number, block, staircase, floor, apartment,
+                                    ' locality, county and postal code. The county separator is always
+                                    ' added. Example: street "S", number "3", locality "L", county "J" and
+                                    ' no postal code give "S  Nr. 3, L, J".
+                                    vAdresa = (If(String.IsNullOrEmpty(vStr) = False, vStr + " ", "")) + (If(String.IsNullOrEmpty(vNr) = False, " Nr. " + vNr, "")) +
+                                        (If(String.IsNullOrEmpty(vBl) = False, " Bl. " + vBl, "")) + (If(String.IsNullOrEmpty(vSc) = False, " Sc. " + vSc, "")) +
+                                        (If(String.IsNullOrEmpty(vEt) = False, " Et. " + vEt, "")) + (If(String.IsNullOrEmpty(vAp) = False, " Ap. " + vAp, "")) +
+                                        (If(String.IsNullOrEmpty(vLocal) = False, ", " + vLocal, "")) +
+                                        ", " + vJudet + (If(String.IsNullOrEmpty(vCodp) = False, ", " + vCodp, ""))
+                                    vtel1 = drc(26).ToString
+                                    vtel2 = drc(27).ToString
 
-                            ' Unlike the detail page, a "0" phone or fax is not treated as missing
-                            ' here.
-                            If (vtel1.Trim() = String.Empty) Then
-                                vTelA = vtel2
-                            ElseIf (vtel2.Trim() = String.Empty) Then
-                                vTelA = vtel1
-                            Else
-                                vTelA = vtel1 + "; " + vtel2
-                            End If
-                            vfax1 = drc(28).ToString
-                            vfax2 = drc(29).ToString
-                            If (vfax1.Trim() = String.Empty) Then
-                                vFaxA = vfax2
-                            ElseIf (vfax2.Trim() = String.Empty) Then
-                                vFaxA = vfax1
-                            Else
-                                vFaxA = vfax1 + "; " + vfax2
-                            End If
-                            vEmailA = String.Empty
-                            Dim mailstmp As String() = Strings.Split(drc(30).ToString.Trim, ":")
-                            For Each mail As String In mailstmp
-                                mail = mail.Trim()
-                                If (mail.Length > 0) Then
-                                    If (vEmailA.Length > 0) Then vEmailA += ";"
-                                    vEmailA += mail
-                                End If
-                            Next
+                                    ' Unlike the detail page, a "0" phone or fax is not treated as missing
+                                    ' here.
+                                    If (vtel1.Trim() = String.Empty) Then
+                                        vTelA = vtel2
+                                    ElseIf (vtel2.Trim() = String.Empty) Then
+                                        vTelA = vtel1
+                                    Else
+                                        vTelA = vtel1 + "; " + vtel2
+                                    End If
+                                    vfax1 = drc(28).ToString
+                                    vfax2 = drc(29).ToString
+                                    If (vfax1.Trim() = String.Empty) Then
+                                        vFaxA = vfax2
+                                    ElseIf (vfax2.Trim() = String.Empty) Then
+                                        vFaxA = vfax1
+                                    Else
+                                        vFaxA = vfax1 + "; " + vfax2
+                                    End If
+                                    vEmailA = String.Empty
+                                    Dim mailstmp As String() = Strings.Split(drc(30).ToString.Trim, ":")
+                                    For Each mail As String In mailstmp
+                                        mail = mail.Trim()
+                                        If (mail.Length > 0) Then
+                                            If (vEmailA.Length > 0) Then vEmailA += ";"
+                                            vEmailA += mail
+                                        End If
+                                    Next
 
-                            vWebA = String.Empty
-                            Dim webtmp As String() = Strings.Split(drc(31).ToString.Trim, ";")
-                            For Each web_ As String In webtmp
-                                web_ = web_.Trim()
-                                If (web_.Length > 0) Then
-                                    If (vWebA.Length > 0) Then vWebA += "; "
-                                    vWebA += web_
-                                End If
-                            Next
+                                    vWebA = String.Empty
+                                    Dim webtmp As String() = Strings.Split(drc(31).ToString.Trim, ";")
+                                    For Each web_ As String In webtmp
+                                        web_ = web_.Trim()
+                                        If (web_.Length > 0) Then
+                                            If (vWebA.Length > 0) Then vWebA += "; "
+                                            vWebA += web_
+                                        End If
+                                    Next
 
-                            vAdmin = String.Empty
-                            ' Strings.Split treats the whole "<br />" string as one delimiter.
-                            ' Each administrator ends up on its own line inside the cell.
-                            Dim admstmp As String() = Strings.Split(drc(35).ToString.Trim, "<br />")
-                            For Each adm As String In admstmp
-                                adm = adm.Trim()
-                                If (adm.Length > 0) Then
-                                    If (vAdmin.Length > 0) Then vAdmin += Chr(13) + Chr(10)
-                                    vAdmin += adm
-                                End If
-                            Next
-
-
-                            If drc(20).ToString = String.Empty Then
-                                vNr = String.Empty
-                            End If
-                            If drc(21).ToString = String.Empty Then
-                                vBl = String.Empty
-                            End If
-                            If drc(22).ToString = String.Empty Then
-                                vSc = String.Empty
-                            End If
-                            If drc(23).ToString = String.Empty Then
-                                vEt = String.Empty
-                            End If
-                            If drc(24).ToString = String.Empty Then
-                                vAp = String.Empty
-                            End If
+                                    vAdmin = String.Empty
+                                    ' Strings.Split treats the whole "<br />" string as one delimiter.
+                                    ' Each administrator ends up on its own line inside the cell.
+                                    Dim admstmp As String() = Strings.Split(drc(35).ToString.Trim, "<br />")
+                                    For Each adm As String In admstmp
+                                        adm = adm.Trim()
+                                        If (adm.Length > 0) Then
+                                            If (vAdmin.Length > 0) Then vAdmin += Chr(13) + Chr(10)
+                                            vAdmin += adm
+                                        End If
+                                    Next
 
 
-                        End While
-                        drc.Close()
-                    End Using
+                                    If drc(20).ToString = String.Empty Then
+                                        vNr = String.Empty
+                                    End If
+                                    If drc(21).ToString = String.Empty Then
+                                        vBl = String.Empty
+                                    End If
+                                    If drc(22).ToString = String.Empty Then
+                                        vSc = String.Empty
+                                    End If
+                                    If drc(23).ToString = String.Empty Then
+                                        vEt = String.Empty
+                                    End If
+                                    If drc(24).ToString = String.Empty Then
+                                        vAp = String.Empty
+                                    End If
 
-                    ' Values are passed in the same order as the 13 columns declared above.
-                    newtable.Rows.Add(vNumeFirma, vNrReg, vCodFiscal, vSectImport, vTariImport, vSectExport, vTariExport,
-                                      vAdresa, vTelA, vFaxA, vEmailA, vWebA, vAdmin)
-                    ii.Text = nrExportate
-                End If
+
+                                End While
+                            End Using
+                        End Using
+
+                        ' Values are passed in the same order as the 13 columns declared above.
+                        newtable.Rows.Add(vNumeFirma, vNrReg, vCodFiscal, vSectImport, vTariImport, vSectExport, vTariExport,
+                                          vAdresa, vTelA, vFaxA, vEmailA, vWebA, vAdmin)
+                        ii.Text = nrExportate
+                    End Sub))
 
             Next
             Dim wb As New XLWorkbook
             wb.Worksheets.Add(newtable)
             wb.SaveAs(sFile)
-            narata()
+            Me.Invoke(New MethodInvoker(AddressOf narata))
         Catch ex As Exception
-            MessageBox.Show(ex.ToString)
-            dg.Enabled = True
+            Me.Invoke(New MethodInvoker(
+                Sub()
+                    MessageBox.Show(ex.ToString)
+                    dg.Enabled = True
+                End Sub))
         Finally
-            ' Thread.Abort from stope_ButtonClick still runs this Finally. When fewer rows were
-            ' written than were counted, the export is reported as "Export oprit". The grid is
-            ' then re-enabled by the stop handler rather than here.
-            If Convert.ToInt32(ii.Text) = Convert.ToInt32(it.Text) Then
-                If nrExportate = 0 Then
-                    MessageBox.Show("Atentie! Pentru a realiza exportul trebuie sa selectati cel putin o firma ", nrExportate & " randuri exportate ", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Me.Invoke(New MethodInvoker(
+                Sub()
+                    ' Thread.Abort from stope_ButtonClick still runs this Finally. When fewer rows were
+                    ' written than were counted, the export is reported as "Export oprit". The grid is
+                    ' then re-enabled by the stop handler rather than here.
+                    If Convert.ToInt32(ii.Text) = Convert.ToInt32(it.Text) Then
+                        If nrExportate = 0 Then
+                            MessageBox.Show("Atentie! Pentru a realiza exportul trebuie sa selectati cel putin o firma ", nrExportate & " randuri exportate ", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
-                Else
-                    MessageBox.Show("Export reusit", nrExportate & " randuri exportate ", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                End If
-                dg.Enabled = True
-                MyThreadExport = Nothing
-            Else
-                ii.Text = nrExportate
-                MessageBox.Show("Export oprit", ii.Text + " randuri exportate ", MessageBoxButtons.OK, MessageBoxIcon.Information)
-            End If
+                        Else
+                            MessageBox.Show("Export reusit", nrExportate & " randuri exportate ", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                        End If
+                        dg.Enabled = True
+                        MyThreadExport = Nothing
+                    Else
+                        ii.Text = nrExportate
+                        MessageBox.Show("Export oprit", ii.Text + " randuri exportate ", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    End If
+                End Sub))
         End Try
 
     End Sub
@@ -1337,6 +1366,7 @@ Public Class ParentRo
                 GroupBox2.Visible = True
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     ''' <summary>

@@ -104,6 +104,7 @@ Namespace Global.System.Data.OleDb
     End Class
 
     Public Class OleDbDataReader
+        Implements IDisposable
         Private ReadOnly inner As SqliteDataReader
 
         Friend Sub New(reader As SqliteDataReader)
@@ -115,6 +116,10 @@ Namespace Global.System.Data.OleDb
         End Function
 
         Public Sub Close()
+            inner.Close()
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
             inner.Close()
         End Sub
 

@@ -22,19 +22,9 @@ Module Catalog
         End Using
     End Sub
 
-    ''' <summary>Holds the whole database until disposed, so that the program's queries wait.</summary>
-    Function Hold() As IDisposable
-        Dim con As New SqliteConnection("Data Source=" & Db)
-        con.Open()
-        Using cmd As New SqliteCommand("BEGIN EXCLUSIVE", con)
-            cmd.ExecuteNonQuery()
-        End Using
-        Return con
-    End Function
-
     ''' <summary>Empties the catalog, then writes the counties, countries and sections the tests use.</summary>
     Sub Reset()
-        ' The last window's connection may hold a reader that a stopped export left open.
+        ' The last window's connection stays open: disposing a window raises no FormClosed.
         If p.con IsNot Nothing Then p.cc()
         For Each t In {"company_subsect", "company_country", "company", "subsect", "sect", "country", "county"}
             Exec("DELETE FROM " & t)
@@ -96,34 +86,6 @@ Module Catalog
         Return File.ReadAllText(Path.Combine(Path.GetTempPath(), "cifile.htm"), Text.Encoding.Unicode)
     End Function
 
-    ''' <summary>
-    ''' Waits for a box other than the main window, answers it and returns its message. A file box
-    ''' gets answer as its file name; a message box has the button that reads answer clicked.
-    ''' </summary>
-    Function Reply(answer As String) As String
-        Dim until = DateTime.Now.AddSeconds(20)
-        While DateTime.Now < until
-            Application.DoEvents()
-            For Each box As Form In Application.OpenForms.Cast(Of Form).ToArray()
-                If TypeOf box Is ParentRo OrElse Not box.Visible Then Continue For
-                Dim said = box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(box)
-                Dim act As Action = Sub() Respond(box, answer)
-                If Not box.InvokeRequired Then
-                    act()
-                Else
-                    ' A box of the export's thread is answered on that thread; wait until it closes.
-                    box.BeginInvoke(act)
-                    While box.Visible AndAlso Not box.IsDisposed
-                        Threading.Thread.Sleep(20)
-                    End While
-                End If
-                Return If(said, box.Text)
-            Next
-            Threading.Thread.Sleep(20)
-        End While
-        Throw New TimeoutException("no box to answer with " & answer)
-    End Function
-
     Private Sub Respond(box As Form, answer As String)
         Dim all = Controls(box)
         Dim name = all.OfType(Of ComboBox).FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
@@ -144,18 +106,29 @@ Module Catalog
     End Function
 
     ''' <summary>
-    ''' Runs act, answers the box that it opens, and returns that box's message. The answer comes
-    ''' from a timer of this thread, which ticks inside the box's modal loop.
+    ''' Runs act, if any, then waits for the next boxes other than the main window, answers them and
+    ''' returns their messages, one a line. A file box gets reply as its file name; a message box
+    ''' has the button that reads reply clicked. The answers come from a timer of this thread, which
+    ''' ticks inside each box's modal loop, so a box that opens inside another's is answered too.
     ''' </summary>
-    Function Answer(reply As String, act As Action) As String
-        Dim said As String = Nothing
+    Function Answer(reply As String, Optional act As Action = Nothing, Optional boxes As Integer = 1) As String
+        Dim said As New List(Of String)
         Dim t As New Timer With {.Interval = 50}
         AddHandler t.Tick, Sub()
-                               t.Stop()
-                               said = Catalog.Reply(reply)
+                               Dim box = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(b) Not TypeOf b Is ParentRo AndAlso b.Visible)
+                               If box Is Nothing Then Return
+                               said.Add(If(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(box), box.Text))
+                               Respond(box, reply)
                            End Sub
         t.Start()
-        act()
-        Return said
+        act?.Invoke()
+        Dim until = DateTime.Now.AddSeconds(20)
+        While said.Count < boxes
+            If DateTime.Now > until Then t.Stop() : Throw New TimeoutException("no box to answer with " & reply)
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+        t.Stop()
+        Return String.Join(vbLf, said)
     End Function
 End Module

@@ -141,8 +141,15 @@ Public Class JobTests
         Using f = Open()
             f.dg(1, 0).Value = True
             f.dg(1, 2).Value = True
+            ' A search while the export runs changes neither the rows exported nor the file.
+            AddHandler f.ii.TextChanged, Sub()
+                                             If f.ii.Text <> "1" Then Return
+                                             f.TxtFirma.Text = "agro"
+                                             f.BtnCauta.PerformClick()
+                                         End Sub
             Answer(file, Sub() f.ToolStripButton17.PerformClick())
-            Assert.Equal("Export reusit", Reply("OK"))
+            Assert.Equal("Export reusit", Answer("OK"))
+            Assert.Equal({"Agro Nord SRL"}, Firms(f))
             Using wb As New XLWorkbook(file)
                 Dim ws = wb.Worksheet("1")
                 Assert.Equal("Nume Firma", ws.Cell(1, 1).GetString())
@@ -172,18 +179,12 @@ Public Class JobTests
         Dim file = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".xlsx")
         Using f = Open()
             f.ToolStripComboBox1.SelectedIndex = 0
-            ' While another connection holds the database, the export waits at its first company,
-            ' so that the stop always comes in the middle of it.
-            Using Hold()
-                Answer(file, Sub() f.ToolStripButton17.PerformClick())
-                While f.ToolStripProgressBar1.Value < 1
-                    Application.DoEvents()
-                End While
-                f.stope.PerformButtonClick()
-                ' The export's Catch first shows the abort, then its Finally reports the stop.
-                Assert.StartsWith("System.Threading.ThreadAbortException", Reply("OK"))
-                Assert.Equal("Export oprit", Reply("OK"))
-            End Using
+            AddHandler f.ii.TextChanged, Sub() If f.ii.Text = "1" Then f.stope.PerformButtonClick()
+            Answer(file, Sub() f.ToolStripButton17.PerformClick())
+            ' The export's Catch first shows the abort, then its Finally reports the stop.
+            Dim said = Answer("OK", boxes:=2)
+            Assert.StartsWith("System.Threading.ThreadAbortException", said)
+            Assert.EndsWith(vbLf & "Export oprit", said)
             Assert.Equal("1", f.ii.Text)
             Assert.Equal("3", f.it.Text)
             Assert.True(f.dg.Enabled)

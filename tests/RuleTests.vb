@@ -62,7 +62,7 @@ Public Class RuleTests
         Using f = Open()
             f.ToolStripComboBox1.SelectedIndex = 0
             Answer(file, Sub() f.ToolStripButton17.PerformClick())
-            Reply("OK")
+            Answer("OK")
         End Using
         Using wb As New XLWorkbook(file)
             Dim ws = wb.Worksheet("1")
