@@ -326,9 +326,6 @@ Public Class ParentRo
         it.Visible = True
         stope.Visible = True
     End Sub
-    ''' <summary>
-    ''' The Width values are given as strings and converted to Integer at run time.
-    ''' </summary>
     Private Sub narata()
         ToolStripProgressBar1.Visible = False
         exp.Visible = False
@@ -336,11 +333,11 @@ Public Class ParentRo
         ii.Visible = False
         it.Visible = False
         stope.Visible = False
-        exp.Width = "0"
-        din.Width = "0"
-        ii.Width = "0"
-        it.Width = "0"
-        stope.Width = "0"
+        exp.Width = 0
+        din.Width = 0
+        ii.Width = 0
+        it.Width = 0
+        stope.Width = 0
     End Sub
     ''' <summary>
     ''' When flc is False, the full list comes from IncarcaFirmeSp. When flc is True, the list comes
@@ -845,7 +842,7 @@ Public Class ParentRo
                 End If
                 vCodp = NullHelper(drc(25))
                 ' Only a non-empty code other than "0" gets the "Cod Postal:" label.
-                If (drc(25).ToString = String.Empty) = False And vCodp.Trim <> "0".Trim Then
+                If (drc(25).ToString = String.Empty) = False And vCodp.Trim <> "0" Then
                     vCodp = "Cod Postal: " + vCodp + " "
                 End If
 
@@ -952,12 +949,10 @@ Public Class ParentRo
             ' closes the buffered and file streams, so the file is complete before wb2 reads it.
             sws.WriteLine(s)
             sws.Close()
-            Dim FisierDate As Object
             ' Path.GetTempPath already ends with a separator, so this names the same file that was
             ' opened at the start of the method.
-            FisierDate = System.IO.Path.GetTempPath + "cifile.htm"
             'deschid fisierul creat cu componenta web browser
-            wb2.Navigate(FisierDate)
+            wb2.Navigate(System.IO.Path.GetTempPath + "cifile.htm")
         Catch ex As Exception
             If drc IsNot Nothing Then drc.Close()
             MessageBox.Show(ex.Message)
@@ -1329,14 +1324,14 @@ Public Class ParentRo
                 ' Index 0, "Incepe cu", makes a prefix match and index 1, "Contine", a substring
                 ' match. Example: "abc" becomes "abc%" or "%abc%".
                 If CboFirma.SelectedIndex = 0 Then
-                    vFirmaParam = TxtFirma.Text.Trim().ToString + "%"
+                    vFirmaParam = TxtFirma.Text.Trim() + "%"
                     If ind = True Then
                         FilterExp += " AND  c.firma like ?"
                     Else
                         FilterExp = " c.firma like ?"
                     End If
                 Else
-                    vFirmaParam = "%" + TxtFirma.Text.Trim().ToString + "%"
+                    vFirmaParam = "%" + TxtFirma.Text.Trim() + "%"
                     If ind = True Then
                         FilterExp += " and  c.firma like ?"
                     Else
