@@ -455,7 +455,6 @@ Public Class ParentRo
             CboSubsect.ValueMember = "id"
             CboSubsect.SelectedIndex = 0
         Catch ex As Exception
-            Dim ss = 1
         Finally
             DomDs.Dispose()
             DomDa.Dispose()
@@ -1427,7 +1426,6 @@ Public Class ParentRo
                     ' form closes.
                     MyThreadExport.IsBackground = True
                     MyThreadExport.Start()
-                    vexp = objSaveFileDialog.FileName
                 Catch ex As Exception
 
                 End Try
@@ -1437,8 +1435,7 @@ Public Class ParentRo
 
     End Sub
     Private Sub ToolStripComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ToolStripComboBox1.SelectedIndexChanged
-        Dim i, it As Integer
-        it = 0
+        Dim i As Integer
 
         ' Index 0 checks every row and index 1 clears every row. Choosing the item that is already
         ' selected raises no event.
