@@ -1394,20 +1394,20 @@ Public Class ParentRo
     Private Sub ToolStripButton17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton17.Click
 
         Dim x As Integer
-        Dim it As Integer = 0
+        Dim nrTotal As Integer = 0
         ' EndEdit commits a checkbox that is still being edited. Without it, the last click would
         ' not be counted.
         dg.EndEdit()
         For x = 0 To dg.Rows.Count - 1
             If (dg(1, x).Value = True) Then
-                it = it + 1
+                nrTotal = nrTotal + 1
             End If
 
         Next
         ' The same "select at least one" message is shown here so that no thread is started for an
         ' empty selection.
-        If it = 0 Then
-            MessageBox.Show("Atentie! Pentru a realiza exportul trebuie sa selectati cel putin o firma ", it & " randuri exportate ", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        If nrTotal = 0 Then
+            MessageBox.Show("Atentie! Pentru a realiza exportul trebuie sa selectati cel putin o firma ", nrTotal & " randuri exportate ", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
         Else
 
