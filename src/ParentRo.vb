@@ -398,9 +398,9 @@ Public Class ParentRo
             ' The "Oricare" row is inserted at index 0 with only column 1 set, so its id stays
             ' DBNull. BtnCauta_Click treats SelectedIndex 0 as "no filter", so this row must stay
             ' first.
-            Dim dr_tari As DataRow = DomDs.Tables(0).NewRow
-            dr_tari(1) = "Oricare"
-            DomDs.Tables(0).Rows.InsertAt(dr_tari, 0)
+            Dim dr_oricare As DataRow = DomDs.Tables(0).NewRow
+            dr_oricare(1) = "Oricare"
+            DomDs.Tables(0).Rows.InsertAt(dr_oricare, 0)
             CboCat.DataSource = DomDs.Tables(0)
             CboCat.DisplayMember = "name"
             CboCat.ValueMember = "id"
@@ -423,9 +423,9 @@ Public Class ParentRo
             DomDa = New OleDbDataAdapter(DomCmd)
             DomDs = New DataSet
             DomDa.Fill(DomDs)
-            Dim dr_tari As DataRow = DomDs.Tables(0).NewRow
-            dr_tari(1) = "Oricare"
-            DomDs.Tables(0).Rows.InsertAt(dr_tari, 0)
+            Dim dr_oricare As DataRow = DomDs.Tables(0).NewRow
+            dr_oricare(1) = "Oricare"
+            DomDs.Tables(0).Rows.InsertAt(dr_oricare, 0)
             CboSect.DataSource = DomDs.Tables(0)
             CboSect.DisplayMember = "name"
             CboSect.ValueMember = "id"
@@ -447,9 +447,9 @@ Public Class ParentRo
             DomDa = New OleDbDataAdapter(DomCmd)
             DomDs = New DataSet
             DomDa.Fill(DomDs)
-            Dim dr_tari As DataRow = DomDs.Tables(0).NewRow
-            dr_tari(1) = "Oricare"
-            DomDs.Tables(0).Rows.InsertAt(dr_tari, 0)
+            Dim dr_oricare As DataRow = DomDs.Tables(0).NewRow
+            dr_oricare(1) = "Oricare"
+            DomDs.Tables(0).Rows.InsertAt(dr_oricare, 0)
             CboSubsect.DataSource = DomDs.Tables(0)
             CboSubsect.DisplayMember = "name"
             CboSubsect.ValueMember = "id"
@@ -468,9 +468,9 @@ Public Class ParentRo
             DomDa = New OleDbDataAdapter(DomCmd)
             DomDs = New DataSet
             DomDa.Fill(DomDs)
-            Dim dr_tari As DataRow = DomDs.Tables(0).NewRow
-            dr_tari(1) = "Oricare"
-            DomDs.Tables(0).Rows.InsertAt(dr_tari, 0)
+            Dim dr_oricare As DataRow = DomDs.Tables(0).NewRow
+            dr_oricare(1) = "Oricare"
+            DomDs.Tables(0).Rows.InsertAt(dr_oricare, 0)
             CboTara.DataSource = DomDs.Tables(0)
             CboTara.DisplayMember = "name"
             CboTara.ValueMember = "id"
@@ -489,9 +489,9 @@ Public Class ParentRo
             DomDa = New OleDbDataAdapter(DomCmd)
             DomDs = New DataSet
             DomDa.Fill(DomDs)
-            Dim dr_tari As DataRow = DomDs.Tables(0).NewRow
-            dr_tari(1) = "Oricare"
-            DomDs.Tables(0).Rows.InsertAt(dr_tari, 0)
+            Dim dr_oricare As DataRow = DomDs.Tables(0).NewRow
+            dr_oricare(1) = "Oricare"
+            DomDs.Tables(0).Rows.InsertAt(dr_oricare, 0)
             CboJud.DataSource = DomDs.Tables(0)
             ' The county list uses denjud and jude rather than name and id. The "Oricare" row
             ' still fills column 1.
