@@ -505,7 +505,7 @@ Public Class ParentRo
             DomCmd.Dispose()
         End Try
     End Sub
-    Function GetSectiuni(ByVal cui As Integer, ByVal cat As Integer)
+    Function GetSectiuni(ByVal cui As Integer, ByVal cat As Integer) As List(Of String)
         Dim values As New List(Of String)()
 
         Dim cmd As OleDb.OleDbCommand = Nothing
@@ -536,7 +536,7 @@ Public Class ParentRo
 
         Return values
     End Function
-    Function GetSubsectiuni(ByVal cui As Integer, ByVal cat As Integer)
+    Function GetSubsectiuni(ByVal cui As Integer, ByVal cat As Integer) As List(Of String)
         Dim values As New List(Of String)()
 
         Dim cmd As OleDb.OleDbCommand = Nothing
@@ -564,7 +564,7 @@ Public Class ParentRo
 
         Return values
     End Function
-    Function GetCountries(ByVal cui As Integer, ByVal cat As Integer)
+    Function GetCountries(ByVal cui As Integer, ByVal cat As Integer) As List(Of String)
         Dim values As New List(Of String)()
 
         Dim cmd As OleDb.OleDbCommand = Nothing
