@@ -1047,19 +1047,19 @@ Public Class ParentRo
                                     vCodFiscal = drc(15).ToString
                                     vSectImport = String.Empty
                                     For Each s_is As String In sel_is
-                                        vSectImport += s_is + Chr(13) + Chr(10)
+                                        vSectImport += s_is + vbCrLf
                                     Next
                                     vTariImport = String.Empty
                                     For Each t_is As String In it_
-                                        vTariImport += t_is + Chr(13) + Chr(10)
+                                        vTariImport += t_is + vbCrLf
                                     Next
                                     vSectExport = String.Empty
                                     For Each s_es As String In sel_es
-                                        vSectExport += s_es + Chr(13) + Chr(10)
+                                        vSectExport += s_es + vbCrLf
                                     Next
                                     vTariExport = String.Empty
                                     For Each t_es As String In et_
-                                        vTariExport += t_es + Chr(13) + Chr(10)
+                                        vTariExport += t_es + vbCrLf
                                     Next
                                     vJudet = drc(16).ToString ' judet
                                     vLocal = drc(17).ToString 'oras
@@ -1132,7 +1132,7 @@ Public Class ParentRo
                                     For Each adm As String In admstmp
                                         adm = adm.Trim()
                                         If (adm.Length > 0) Then
-                                            If (vAdmin.Length > 0) Then vAdmin += Chr(13) + Chr(10)
+                                            If (vAdmin.Length > 0) Then vAdmin += vbCrLf
                                             vAdmin += adm
                                         End If
                                     Next
