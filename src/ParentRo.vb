@@ -596,8 +596,8 @@ Public Class ParentRo
     ''' <summary>
     ''' Returns column 0 of the target row. With navboolf set, that is the row after the current
     ''' one; with navboolp set, the row before. Example: the current row is 4 and navboolf is True,
-    ''' so row 5's code is returned. The final Return 0 is reached only when both flags are True,
-    ''' which no handler shown here sets.
+    ''' so row 5's code is returned. One of the three branches always returns, so the final Return 0
+    ''' is not reached.
     ''' </summary>
     Function CurrentCUI()
         If (navboolf = True) Then
